@@ -26,7 +26,11 @@ Public Class FrmStartTests
             Sub()
                 For Each dialog As Form In Application.OpenForms
                     If dialog IsNot f AndAlso dialog.Visible AndAlso dialog.IsHandleCreated Then
-                        If answer Is Nothing Then dialog.Close() Else If Not answer(dialog) Then Exit Sub
+                        If answer Is Nothing Then
+                            dialog.Close()
+                        ElseIf Not answer(dialog) Then
+                            Exit Sub
+                        End If
                         seen = True
                         timer.Stop()
                         Exit Sub
