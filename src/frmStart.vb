@@ -108,6 +108,10 @@ Public Class frmStart
         Dim idx, idx2 As Integer
         Dim itemMax As Integer
         Dim paarIdx As Int32
+        ' A Ctrl-click can take away the last selected row, and then there is no pair to select.
+        If lvwQuellen.SelectedItems.Count = 0 Then
+            Exit Sub
+        End If
         idx = lvwQuellen.SelectedItems.Item(0).Index
         For itemMax = 0 To lvwQuellen.Items.Count - 1
             lvwQuellen.Items.Item(itemMax).Selected = False
@@ -126,9 +130,14 @@ Public Class frmStart
             MsgBox("Es ist kein Eintrag der Liste ausgewählt" & vbCr & "Nichts wurde verändert", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkCancel, progName)
             Exit Sub
         End If
-        ' This relies on the click handler having selected the pair's first two rows. Row index
-        ' plus 2 is the blank row, so all three rows are removed together.
-        lvwQuellen.Items(lvwQuellen.SelectedItems.Item(0).Index + 2).Selected = True
+        ' A row may also be selected with the keyboard, which skips the click handler. As there,
+        ' rounding down to a multiple of three finds the pair's first row, and its three rows
+        ' (core file, follow-up file, blank row) alone are selected and removed together.
+        Dim paarStart As Integer = CInt(Int(lvwQuellen.SelectedItems.Item(0).Index / 3) * 3)
+        lvwQuellen.SelectedItems.Clear()
+        lvwQuellen.Items(paarStart).Selected = True
+        lvwQuellen.Items(paarStart + 1).Selected = True
+        lvwQuellen.Items(paarStart + 2).Selected = True
         For Each element As ListViewItem In lvwQuellen.SelectedItems
             element.Remove()
         Next
@@ -198,35 +207,42 @@ Public Class frmStart
         Directory.CreateDirectory(zielVerz)
         kernSW = New IO.StreamWriter(zielVerz & "kernDat.txt", False, enc)
         betrSW = New IO.StreamWriter(zielVerz & "betrDat.txt", False, enc)
-        For dateiZaehler = 1 To dateiMax
-            betrSR = New IO.StreamReader(quellVerzBetr(dateiZaehler), enc)
-            Do Until betrSR.Peek = -1
-                ' k is never reset between sources. Numbers therefore run on consecutively across
-                ' all merged databases, and each core record shares its number with its follow-up
-                ' records.
-                k += 1
-                dsID = betrSR.ReadLine
-                dsBetr = getDSPara(dsID, 1)
-                ' The follow-up file is reopened for every core line so each scan starts from the
-                ' top. Run time grows with core lines times follow-up lines.
-                kernSR = New IO.StreamReader(quellverzKern(dateiZaehler), enc)
-                Do Until kernSR.Peek = -1
-                    dsKern = kernSR.ReadLine
-                    If getDSPara(dsKern, 1) = dsBetr Then
-                        ' The first five characters are taken as the record number and replaced by
-                        ' the new one. Field 1 links a follow-up line to its core line.
-                        dsBetrMitID = formatiereID(k) & marRight(dsKern, Len(dsKern) - 5)
-                        betrSW.WriteLine(dsBetrMitID)
-                    End If
+        ' The files are closed even when a source file is missing or a line can't be read, so
+        ' what was merged up to then is written out.
+        Try
+            For dateiZaehler = 1 To dateiMax
+                betrSR = New IO.StreamReader(quellVerzBetr(dateiZaehler), enc)
+                Do Until betrSR.Peek = -1
+                    ' k is never reset between sources. Numbers therefore run on consecutively across
+                    ' all merged databases, and each core record shares its number with its follow-up
+                    ' records.
+                    k += 1
+                    dsID = betrSR.ReadLine
+                    dsBetr = getDSPara(dsID, 1)
+                    ' The follow-up file is reopened for every core line so each scan starts from the
+                    ' top. Run time grows with core lines times follow-up lines.
+                    kernSR = New IO.StreamReader(quellverzKern(dateiZaehler), enc)
+                    Do Until kernSR.Peek = -1
+                        dsKern = kernSR.ReadLine
+                        If getDSPara(dsKern, 1) = dsBetr Then
+                            ' The first five characters are taken as the record number and replaced by
+                            ' the new one. Field 1 links a follow-up line to its core line.
+                            dsBetrMitID = formatiereID(k) & marRight(dsKern, Len(dsKern) - 5)
+                            betrSW.WriteLine(dsBetrMitID)
+                        End If
+                    Loop
+                    kernSR.Close()
+                    dsKernMitID = formatiereID(k) & marRight(dsID, Len(dsID) - 5)
+                    kernSW.WriteLine(dsKernMitID)
                 Loop
-                kernSR.Close()
-                dsKernMitID = formatiereID(k) & marRight(dsID, Len(dsID) - 5)
-                kernSW.WriteLine(dsKernMitID)
-            Loop
-            betrSR.Close()
-        Next dateiZaehler
-        betrSW.Close()
-        kernSW.Close()
+                betrSR.Close()
+            Next dateiZaehler
+        Finally
+            If kernSR IsNot Nothing Then kernSR.Close()
+            If betrSR IsNot Nothing Then betrSR.Close()
+            betrSW.Close()
+            kernSW.Close()
+        End Try
         MsgBox("Fertig." & vbCr & vbCr & "Die zusammengeführten Datenbankdateien im Ordner " & vbCr & vbCr & zielVerz & vbCr & vbCr & "einem Unterordner des Ordners, in dem sich dieses Programm befindet", MsgBoxStyle.Information, progName)
     End Sub
 End Class

@@ -164,6 +164,11 @@ Public Class FrmStartTests
         ClickRow(4)
         Assert.False(Click(f.cmdEntfernen))
         Assert.Equal({"k1", "b1", "", "k3", "b3", ""}, Rows())
+        ' A row selected with the keyboard raises no Click.
+        f.lvwQuellen.SelectedItems.Clear()
+        f.lvwQuellen.Items(1).Selected = True
+        Assert.False(Click(f.cmdEntfernen))
+        Assert.Equal({"k3", "b3", ""}, Rows())
     End Sub
 
     <Fact>
