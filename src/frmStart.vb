@@ -130,14 +130,11 @@ Public Class frmStart
             MsgBox("Es ist kein Eintrag der Liste ausgewählt" & vbCr & "Nichts wurde verändert", MsgBoxStyle.Exclamation Or MsgBoxStyle.OkCancel, progName)
             Exit Sub
         End If
-        ' A row may also be selected with the keyboard, which skips the click handler. As there,
-        ' rounding down to a multiple of three finds the pair's first row, and its three rows
-        ' (core file, follow-up file, blank row) alone are selected and removed together.
-        Dim paarStart As Integer = CInt(Int(lvwQuellen.SelectedItems.Item(0).Index / 3) * 3)
-        lvwQuellen.SelectedItems.Clear()
-        lvwQuellen.Items(paarStart).Selected = True
-        lvwQuellen.Items(paarStart + 1).Selected = True
-        lvwQuellen.Items(paarStart + 2).Selected = True
+        ' A row may also be selected with the keyboard, which raises no click, so the click handler
+        ' is run here to select the pair's first two rows. Row index plus 2 is the blank row, so
+        ' all three rows are removed together.
+        lvwQuellen_click(lvwQuellen, e)
+        lvwQuellen.Items(lvwQuellen.SelectedItems.Item(0).Index + 2).Selected = True
         For Each element As ListViewItem In lvwQuellen.SelectedItems
             element.Remove()
         Next
