@@ -151,7 +151,7 @@ Public Class frmStart
         Dim dateiZaehler As Integer = 0
         Dim kernSR, betrSR As IO.StreamReader
         Dim kernSW, betrSW As IO.StreamWriter
-        Dim quellverzKern(), quellVerzBetr() As String
+        Dim quellVerzKern(), quellVerzBetr() As String
         Dim dsID, dsKern, dsBetr, dsKernMitID, dsBetrMitID As String
         zielVerz = ""
         Dim ii As Int32
@@ -163,13 +163,11 @@ Public Class frmStart
                 Exit Sub
             End If
             ' Both arrays are used from index 1, so index 0 stays empty.
-            ReDim quellVerzBetr(dateiMax), quellverzKern(dateiMax)
+            ReDim quellVerzBetr(dateiMax), quellVerzKern(dateiMax)
             For ii = 1 To dateiMax
-                ' The first row of each group is the kernDat file, so quellVerzBetr holds core
-                ' files and quellverzKern holds follow-up files. The merge loop reads them in that
-                ' same crossed way, so core lines still end up in kernDat.txt.
-                quellVerzBetr(ii) = .Items((ii - 1) * 3).Text
-                quellverzKern(ii) = .Items((ii - 1) * 3 + 1).Text
+                ' The first row of each group is the kernDat file, the second its betrDat file.
+                quellVerzKern(ii) = .Items((ii - 1) * 3).Text
+                quellVerzBetr(ii) = .Items((ii - 1) * 3 + 1).Text
             Next
         End With
         ab = Now
@@ -208,31 +206,31 @@ Public Class frmStart
         ' what was merged up to then is written out.
         Try
             For dateiZaehler = 1 To dateiMax
-                betrSR = New IO.StreamReader(quellVerzBetr(dateiZaehler), enc)
-                Do Until betrSR.Peek = -1
+                kernSR = New IO.StreamReader(quellVerzKern(dateiZaehler), enc)
+                Do Until kernSR.Peek = -1
                     ' k is never reset between sources. Numbers therefore run on consecutively across
                     ' all merged databases, and each core record shares its number with its follow-up
                     ' records.
                     k += 1
-                    dsID = betrSR.ReadLine
-                    dsBetr = getDSPara(dsID, 1)
+                    dsKern = kernSR.ReadLine
+                    dsID = getDSPara(dsKern, 1)
                     ' The follow-up file is reopened for every core line so each scan starts from the
                     ' top. Run time grows with core lines times follow-up lines.
-                    kernSR = New IO.StreamReader(quellverzKern(dateiZaehler), enc)
-                    Do Until kernSR.Peek = -1
-                        dsKern = kernSR.ReadLine
-                        If getDSPara(dsKern, 1) = dsBetr Then
+                    betrSR = New IO.StreamReader(quellVerzBetr(dateiZaehler), enc)
+                    Do Until betrSR.Peek = -1
+                        dsBetr = betrSR.ReadLine
+                        If getDSPara(dsBetr, 1) = dsID Then
                             ' The first five characters are taken as the record number and replaced by
                             ' the new one. Field 1 links a follow-up line to its core line.
-                            dsBetrMitID = formatiereID(k) & marRight(dsKern, Len(dsKern) - 5)
+                            dsBetrMitID = formatiereID(k) & marRight(dsBetr, Len(dsBetr) - 5)
                             betrSW.WriteLine(dsBetrMitID)
                         End If
                     Loop
-                    kernSR.Close()
-                    dsKernMitID = formatiereID(k) & marRight(dsID, Len(dsID) - 5)
+                    betrSR.Close()
+                    dsKernMitID = formatiereID(k) & marRight(dsKern, Len(dsKern) - 5)
                     kernSW.WriteLine(dsKernMitID)
                 Loop
-                betrSR.Close()
+                kernSR.Close()
             Next dateiZaehler
         Finally
             If kernSR IsNot Nothing Then kernSR.Close()
