@@ -6,12 +6,12 @@ Public Class frmStart
     Dim progName As String
     Private Sub frmStart_load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim zaehler As Integer
-        Dim kernZeichen As String = ""
+        Dim vollVersion As String = ""
         Dim version As String = ""
         Dim versionsZeichen As String = ""
-        kernZeichen = My.Application.Info.Version.ToString
-        For i = 1 To Len(kernZeichen)
-            versionsZeichen = Mid(kernZeichen, i, 1)
+        vollVersion = My.Application.Info.Version.ToString
+        For i = 1 To Len(vollVersion)
+            versionsZeichen = Mid(vollVersion, i, 1)
             If versionsZeichen = "." Then
                 zaehler += 1
                 If zaehler = 2 Then
@@ -43,43 +43,43 @@ Public Class frmStart
     Private Sub cmdExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExit.Click
         Me.Close()
     End Sub
-    Dim ans As OpenFileDialog
-    Dim dummy As String
+    Dim dateiDialog As OpenFileDialog
+    Dim dateiName As String
     Private Sub cmdAuswahlKernDat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAuswahlKernDat.Click
-        ans = New OpenFileDialog
-        ans.Filter = "txt files (*.txt)|*.txt|" & "All files (*.*)|*.*"
-        ans.Title = progName & " - Auswahl kernDat"
-        ans.ShowDialog()
-        dummy = ans.FileName
+        dateiDialog = New OpenFileDialog
+        dateiDialog.Filter = "txt files (*.txt)|*.txt|" & "All files (*.*)|*.*"
+        dateiDialog.Title = progName & " - Auswahl kernDat"
+        dateiDialog.ShowDialog()
+        dateiName = dateiDialog.FileName
         ' A cancelled dialog leaves FileName empty, so the label keeps its old path.
-        If dummy <> "" Then
-            lblQKernDat.Text = dummy
+        If dateiName <> "" Then
+            lblQKernDat.Text = dateiName
         End If
-        ans.Dispose()
+        dateiDialog.Dispose()
     End Sub
 
     Private Sub cmdAuswahlBetrDat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAuswahlBetrDat.Click
-        ans = New OpenFileDialog
-        ans.Filter = "txt files (*.txt)|*.txt|" & "All files (*.*)|*.*"
-        ans.Title = progName & " - Auswahl betrDat"
-        ans.ShowDialog()
-        dummy = ans.FileName
-        If dummy <> "" Then
-            lblQBetrDat.Text = dummy
+        dateiDialog = New OpenFileDialog
+        dateiDialog.Filter = "txt files (*.txt)|*.txt|" & "All files (*.*)|*.*"
+        dateiDialog.Title = progName & " - Auswahl betrDat"
+        dateiDialog.ShowDialog()
+        dateiName = dateiDialog.FileName
+        If dateiName <> "" Then
+            lblQBetrDat.Text = dateiName
         End If
-        ans.Dispose()
+        dateiDialog.Dispose()
     End Sub
 
     Private Sub cmdHinzufügen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHinzufügen.Click
         Dim itemMax, itZaehler As Integer
-        Dim str1, str2 As String
-        str1 = lblQKernDat.Text
-        str2 = lblQBetrDat.Text
-        If str1 = "" Or str2 = "" Then
+        Dim kernDatei, betrDatei As String
+        kernDatei = lblQKernDat.Text
+        betrDatei = lblQBetrDat.Text
+        If kernDatei = "" Or betrDatei = "" Then
             MsgBox("Bitte zunächst beide Quell-Dateien auswählen", MsgBoxStyle.Exclamation, progName)
             Exit Sub
         End If
-        If str1 = str2 Then
+        If kernDatei = betrDatei Then
             MsgBox("Bitte unterschiedliche Quell-Dateien auswählen", MsgBoxStyle.Exclamation, _
                    progName)
             Exit Sub
@@ -87,7 +87,7 @@ Public Class frmStart
         itemMax = lvwQuellen.Items.Count
         For itZaehler = 0 To itemMax - 1
             ' A file is refused if it already appears in any pair.
-            If str1 = lvwQuellen.Items(itZaehler).Text Or str2 = lvwQuellen.Items(itZaehler).Text Then
+            If kernDatei = lvwQuellen.Items(itZaehler).Text Or betrDatei = lvwQuellen.Items(itZaehler).Text Then
                 MsgBox("Es befindet sich schon ein File in der ListView." & vbCr & "Sie wurde nicht verändert.", MsgBoxStyle.Exclamation, progName)
                 Exit Sub
             End If
@@ -106,15 +106,15 @@ Public Class frmStart
 
     Private Sub lvwQuellen_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwQuellen.Click
         Dim idx, idx2 As Integer
-        Dim itemMax As Integer
+        Dim itZaehler As Integer
         Dim paarIdx As Int32
         ' A Ctrl-click can take away the last selected row, and then there is no pair to select.
         If lvwQuellen.SelectedItems.Count = 0 Then
             Exit Sub
         End If
         idx = lvwQuellen.SelectedItems.Item(0).Index
-        For itemMax = 0 To lvwQuellen.Items.Count - 1
-            lvwQuellen.Items.Item(itemMax).Selected = False
+        For itZaehler = 0 To lvwQuellen.Items.Count - 1
+            lvwQuellen.Items.Item(itZaehler).Selected = False
         Next
         For paarIdx = 0 To 1
             ' Each pair takes three rows (core file, follow-up file, blank row), so rounding down
@@ -143,10 +143,10 @@ Public Class frmStart
     Private Sub cmdZusammenfassen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZusammenfassen.Click
         Dim zielVerz As String = ""
         Dim dateiMax As Integer = 0
-        Dim dsMitID As String
-        Dim ab As DateTime
+        Dim datumsTeil As String
+        Dim jetzt As DateTime
         Dim zielVerzZaehler As Integer = 0
-        Dim zwerg As String = ""
+        Dim datum As String = ""
         Dim k As Integer = 0
         Dim dateiZaehler As Integer = 0
         Dim kernSR, betrSR As IO.StreamReader
@@ -170,22 +170,22 @@ Public Class frmStart
                 quellVerzBetr(ii) = .Items((ii - 1) * 3 + 1).Text
             Next
         End With
-        ab = Now
+        jetzt = Now
         ' The date is built as day, month, year with two-digit day and month. For example, day 5
         ' and month 3 give "0503" followed by the year.
-        dsMitID = CStr(ab.Day)
-        If Len(dsMitID) = 1 Then
-            dsMitID = "0" & dsMitID
+        datumsTeil = CStr(jetzt.Day)
+        If Len(datumsTeil) = 1 Then
+            datumsTeil = "0" & datumsTeil
         End If
-        zwerg = zwerg & dsMitID
-        dsMitID = CStr(ab.Month)
-        If Len(dsMitID) = 1 Then
-            dsMitID = "0" & dsMitID
+        datum = datum & datumsTeil
+        datumsTeil = CStr(jetzt.Month)
+        If Len(datumsTeil) = 1 Then
+            datumsTeil = "0" & datumsTeil
         End If
-        zwerg = zwerg & dsMitID
-        dsMitID = CStr(ab.Year)
-        zwerg += dsMitID
-        zielVerz = workVerz & "DB-Zusammenführung_" & zwerg
+        datum = datum & datumsTeil
+        datumsTeil = CStr(jetzt.Year)
+        datum += datumsTeil
+        zielVerz = workVerz & "DB-Zusammenführung_" & datum
         If Directory.Exists(zielVerz) Then
             Do
                 zielVerzZaehler += 1

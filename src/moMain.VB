@@ -14,7 +14,7 @@ Module moMain
     'speziell für die Codierung von Artikeldaten-Textformat V1.4
     Public Function getDSPara(ByVal ds As String, ByVal pNr As Integer) As String
         Dim i, s, e As Integer
-        Dim ml As Integer = 1
+        Dim feldNr As Integer = 1
         Dim t As String
         Dim tmp As String = ""
 
@@ -22,11 +22,11 @@ Module moMain
         For i = 1 To s
             t = Mid(ds, i, 1)
             If t = Trennzeichen Then
-                ml = ml + 1
-                If ml > pNr Then
+                feldNr = feldNr + 1
+                If feldNr > pNr Then
                     Exit For
                 End If
-            ElseIf ml = pNr Then
+            ElseIf feldNr = pNr Then
                 tmp = tmp & t
             End If
         Next
@@ -57,10 +57,10 @@ Module moMain
 
     Public Function getPfad(ByVal text As String) As String
         Dim i As Integer
-        Dim ii As String
+        Dim zeichen As String
         For i = Len(text) To 1 Step -1
-            ii = Mid(text, i, 1)
-            If ii = "\" Then Exit For
+            zeichen = Mid(text, i, 1)
+            If zeichen = "\" Then Exit For
         Next
         Return marLeft(text, i)
     End Function
