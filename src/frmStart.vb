@@ -153,7 +153,6 @@ Public Class frmStart
         Dim kernSW, betrSW As IO.StreamWriter
         Dim quellVerzKern(), quellVerzBetr() As String
         Dim dsID, dsKern, dsBetr, dsKernMitID, dsBetrMitID As String
-        zielVerz = ""
         Dim ii As Int32
         With lvwQuellen
             ' Three list rows make one database pair, and at least two pairs are needed.

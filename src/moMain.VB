@@ -13,7 +13,7 @@ Module moMain
 
     'speziell für die Codierung von Artikeldaten-Textformat V1.4
     Public Function getDSPara(ByVal ds As String, ByVal pNr As Integer) As String
-        Dim i, s, e As Integer
+        Dim i, s As Integer
         Dim feldNr As Integer = 1
         Dim t As String
         Dim tmp As String = ""
